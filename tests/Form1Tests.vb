@@ -17,7 +17,7 @@ Public Class Form1Tests
         If Directory.Exists(Sim) Then Directory.Delete(Sim, True)
     End Sub
 
-    Private Sub Connect(ParamArray menu As String())
+    Private Sub Connect(menu As String())
         Directory.CreateDirectory(Sim)
         File.WriteAllLines(Path.Combine(Sim, "menu.txt"), menu)
         Panel.Show()
@@ -45,6 +45,10 @@ Public Class Form1Tests
         Return Enumerable.Range(1, 10).Count(Function(number) Button(number).Visible)
     End Function
 
+    Private Shared Function Menu(optionCount As Integer) As String()
+        Return {"Select a service"}.Concat(Enumerable.Range(1, optionCount).Select(Function(number) "Option " & number)).ToArray()
+    End Function
+
     Private Function LastKey() As String
         Return File.ReadAllLines(Path.Combine(Sim, "keys.txt")).Last()
     End Function
@@ -59,22 +63,22 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub MirrorsTheMenuAndHidesItWhenItHasNoOptions()
-        Connect("Select a service", "Deboarding", "Catering", "Refueling")
+        Connect(Menu(3))
         WaitFor(Function() Panel.Controls("Label1").Text = "Select a service")
-        Assert.Equal({"Deboarding", "Catering", "Refueling"}, {Button(1).Text, Button(2).Text, Button(3).Text})
+        Assert.Equal(Menu(3).Skip(1), {Button(1).Text, Button(2).Text, Button(3).Text})
         Assert.Equal(3, OptionsShown())
-        File.WriteAllLines(Path.Combine(Sim, "menu.txt"), {"Select a service"})
+        File.WriteAllLines(Path.Combine(Sim, "menu.txt"), Menu(0))
         WaitFor(Function() OptionsShown() = 0)
         Assert.Equal("Show GSX Menu", Button(11).Text)
     End Sub
 
     <Fact>
     Public Sub Button11ShowsAndHidesTheMenu()
-        Connect()
+        Connect(Menu(0))
         Button(11).PerformClick()
         Assert.Equal("Shift+Control+F12", LastKey())
         Assert.Equal("Hide GSX Menu", Button(11).Text)
-        File.WriteAllLines(Path.Combine(Sim, "menu.txt"), {"Select a service", "Deboarding"})
+        File.WriteAllLines(Path.Combine(Sim, "menu.txt"), Menu(1))
         WaitFor(Function() Button(1).Visible)
         Button(11).PerformClick()
         Assert.Equal("Shift+Control+F12", LastKey())
@@ -83,8 +87,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub AnOptionIsSentAsItsDigitAndTheButtonsAreRefilled()
-        Dim options = Enumerable.Range(1, 10).Select(Function(number) "Option " & number)
-        Connect({"Select a service"}.Concat(options).ToArray())
+        Connect(Menu(10))
         WaitFor(Function() OptionsShown() = 10)
         Button(2).PerformClick()
         Assert.Equal("D2", LastKey())
@@ -96,11 +99,10 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub ShowsTenOptionsAtMostAndHidesThoseLeftOverByALongerMenu()
-        Dim options = Enumerable.Range(1, 11).Select(Function(number) "Option " & number)
-        Connect({"Select a service"}.Concat(options).ToArray())
+        Connect(Menu(11))
         WaitFor(Function() OptionsShown() = 10)
         Assert.Equal("Option 10", Button(10).Text)
-        File.WriteAllLines(Path.Combine(Sim, "menu.txt"), {"Select a service", "Option 1", "Option 2"})
+        File.WriteAllLines(Path.Combine(Sim, "menu.txt"), Menu(2))
         WaitFor(Function() OptionsShown() = 2)
     End Sub
 End Class
