@@ -15,7 +15,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Tries to open the connection every 1000 ms; a failed Open only changes the status text. Once
-    ''' open, this timer stays stopped and TimerMain takes over polling.
+    ''' open, this timer stops and TimerMain takes over polling until the connection drops.
     ''' </summary>
     Private Sub TimerConnection_Tick(sender As Object, e As EventArgs) Handles TimerConnection.Tick
         Try
@@ -32,20 +32,24 @@ Public Class Form1
     End Sub
 
     Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
-        GSXMenu.RefreshData()
-        ' Both branches send the same Ctrl+Shift+F12 hotkey; the menu state read here only decides
-        ' the label text and whether the buttons are refilled.
-        If GSXMenu.MenuItemCount > 0 And GSXMenu.IsMenu = True Then
-            FSUIPC.FSUIPCConnection.Process()
-            FSUIPC.FSUIPCConnection.SendKeyToFS(Keys.F12, FSUIPC.SendModifierKeys.Shift Or FSUIPC.SendModifierKeys.Control, Nothing)
-            Button11.Text = "Show GSX Menu"
-        Else
-            FSUIPC.FSUIPCConnection.Process()
-            FSUIPC.FSUIPCConnection.SendKeyToFS(Keys.F12, FSUIPC.SendModifierKeys.Shift Or FSUIPC.SendModifierKeys.Control, Nothing)
-            GSXButtons()
-            Button11.Text = "Hide GSX Menu"
+        Try
+            GSXMenu.RefreshData()
+            ' Both branches send the same Ctrl+Shift+F12 hotkey; the menu state read here only decides
+            ' the label text and whether the buttons are refilled.
+            If GSXMenu.MenuItemCount > 0 And GSXMenu.IsMenu = True Then
+                FSUIPC.FSUIPCConnection.Process()
+                FSUIPC.FSUIPCConnection.SendKeyToFS(Keys.F12, FSUIPC.SendModifierKeys.Shift Or FSUIPC.SendModifierKeys.Control, Nothing)
+                Button11.Text = "Show GSX Menu"
+            Else
+                FSUIPC.FSUIPCConnection.Process()
+                FSUIPC.FSUIPCConnection.SendKeyToFS(Keys.F12, FSUIPC.SendModifierKeys.Shift Or FSUIPC.SendModifierKeys.Control, Nothing)
+                GSXButtons()
+                Button11.Text = "Hide GSX Menu"
 
-        End If
+            End If
+        Catch
+            ToolStripStatusLabel1.Text = "Disconnected"
+        End Try
     End Sub
     Private Sub GSXButtons()
         GSXMenu.RefreshData()
@@ -197,23 +201,32 @@ Public Class Form1
 
     ''' <summary>
     ''' Runs every 1000 ms once connected. A menu with zero items clears all texts, hides every
-    ''' button and resets the label to Show.
+    ''' button and resets the label to Show. A failed read closes the connection, hides every button
+    ''' and hands back to TimerConnection.
     ''' </summary>
     Private Sub TimerMain_Tick(sender As Object, e As EventArgs) Handles TimerMain.Tick
-        GSXMenu.RefreshData()
-        If GSXMenu.IsMenu Then
-            GSXButtons()
-        End If
-        If GSXMenu.MenuItemCount > 0 Then
+        Try
             GSXMenu.RefreshData()
-            Label1.Text = GSXMenu.MenuPromptText
-            Button11.Text = "Hide GSX Menu"
-        End If
-        If GSXMenu.MenuItemCount = 0 Then
-            ClearButtonText()
+            If GSXMenu.IsMenu Then
+                GSXButtons()
+            End If
+            If GSXMenu.MenuItemCount > 0 Then
+                GSXMenu.RefreshData()
+                Label1.Text = GSXMenu.MenuPromptText
+                Button11.Text = "Hide GSX Menu"
+            End If
+            If GSXMenu.MenuItemCount = 0 Then
+                ClearButtonText()
+                HideButton()
+                Button11.Text = "Show GSX Menu"
+            End If
+        Catch
+            FSUIPC.FSUIPCConnection.Close()
             HideButton()
-            Button11.Text = "Show GSX Menu"
-        End If
+            TimerMain.Stop()
+            TimerConnection.Start()
+            ToolStripStatusLabel1.Text = "Disconnected"
+        End Try
 
     End Sub
     ''' <summary>

@@ -54,11 +54,17 @@ Public Class Form1Tests
     End Function
 
     <Fact>
-    Public Sub ConnectsOnceTheSimulatorIsThere()
+    Public Sub ConnectsOnceTheSimulatorIsThereAndAgainAfterItCloses()
         Panel.Show()
         WaitFor(Function() Status() = "Disconnected")
-        Directory.CreateDirectory(Sim)
-        WaitFor(Function() Status() = "Connected")
+        Button(11).PerformClick()
+        Connect(Menu(1))
+        WaitFor(Function() Button(1).Visible)
+        Directory.Delete(Sim, True)
+        WaitFor(Function() Status() = "Disconnected")
+        Assert.False(Button(1).Visible)
+        Connect(Menu(1))
+        WaitFor(Function() Button(1).Visible)
     End Sub
 
     <Fact>

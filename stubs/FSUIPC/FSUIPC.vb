@@ -33,6 +33,10 @@ Public Class FSUIPCConnection
         If Not Opened Then Throw New IOException("No simulator folder at FSUIPC_SIM: " & SimFolder)
     End Sub
 
+    Public Shared Sub Close()
+        Opened = False
+    End Sub
+
     ''' <summary>
     ''' The stand-in has no offsets to exchange: menus are read and keys written when they are asked for.
     ''' </summary>
@@ -58,8 +62,10 @@ Public Class TextMenu
 
     ''' <summary>
     ''' Reads the menu now shown in the simulator; no menu.txt, or one without option lines, is no menu.
+    ''' Throws, as a dropped connection does, once the simulator's folder is gone.
     ''' </summary>
     Public Sub RefreshData()
+        If Not Directory.Exists(FSUIPCConnection.SimFolder) Then Throw New IOException("The simulator at FSUIPC_SIM has closed: " & FSUIPCConnection.SimFolder)
         Dim menuFile = Path.Combine(FSUIPCConnection.SimFolder, "menu.txt")
         Dim lines = If(File.Exists(menuFile), File.ReadAllLines(menuFile), {})
         Prompt = lines.FirstOrDefault()
